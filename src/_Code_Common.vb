@@ -1,0 +1,173 @@
+''' <summary>
+''' Saves and restores a form's size and position in the INI section named after the form.
+''' </summary>
+Public Class PersistForm
+
+    Private _strForm As Form
+    Private _bolIsLoaded As Boolean = False  ' Serves for tracking whether a form has been loaded (Do not save or load settings until it has)
+
+    Public Sub New(theForm As Form)
+        _strForm = theForm
+    End Sub
+    Public Property Form As Form
+        Get
+            Return _strForm
+        End Get
+        Set(value As Form)
+            _strForm = value
+        End Set
+    End Property
+    Public Sub LoadSettings()
+        On Error Resume Next
+        ' Size is restored before position because the default centred position is worked out from
+        ' the form's current width and height.
+        _formSizeLoad(_strForm)
+        _formPositionLoad(_strForm)
+        _bolIsLoaded = True
+    End Sub
+    Public Sub SaveSettings()
+        On Error Resume Next
+        ' Nothing is saved until LoadSettings has run, so a form closed before loading cannot
+        ' overwrite the stored bounds with its designer size.
+        If _bolIsLoaded Then
+            _formPositionSave(_strForm)
+            _formSizeSave(_strForm)
+        End If
+    End Sub
+    Private Sub _formSizeSave(theForm As Form)
+        Try
+            ' Only a normal window is saved, so minimised or maximised bounds never replace the
+            ' last normal size.
+            If theForm.WindowState = FormWindowState.Normal Then
+                ' Save this form's size.
+                Settings.INIWrite(theForm.Name, "Window Width", theForm.Width)
+                Settings.INIWrite(theForm.Name, "Window Height", theForm.Height)
+            End If
+        Catch ex As Exception
+            MsgBox("Error saving form size for '" & theForm.Name & "': " & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+    Private Sub _formSizeLoad(theForm As Form, Optional theDefaultHeight As Long = -1, Optional theDefaultWidth As Long = -1)
+        Try
+            Dim w As String
+            Dim h As String
+            ' Restore this form's size.
+            If theDefaultHeight = -1 Then
+                h = theForm.Height
+            Else
+                h = theDefaultHeight
+            End If
+            If theDefaultWidth = -1 Then
+                w = theForm.Width
+            Else
+                w = theDefaultWidth
+            End If
+            ' A stored value of -1 falls back to the default, as does a missing key.
+            If CInt(Settings.INIRead(theForm.Name, "Window Height", h, False, False)) = -1 Then
+                theForm.Height = h
+            Else
+                theForm.Height = Settings.INIRead(theForm.Name, "Window Height", h, False, False)
+            End If
+            If CInt(Settings.INIRead(theForm.Name, "Window Width", w, False, False)) = -1 Then
+                theForm.Width = w
+            Else
+                theForm.Width = Settings.INIRead(theForm.Name, "Window Width", w, False, False)
+            End If
+        Catch ex As Exception
+            theForm.ResumeLayout()
+            MsgBox("Error loading form size for '" & theForm.Name & "': " & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub _formPositionSave(theForm As Form)
+        Try
+            If theForm.WindowState = FormWindowState.Normal Then
+                ' Save this form's location.
+                Settings.INIWrite(theForm.Name, "Window Left", theForm.Left)
+                Settings.INIWrite(theForm.Name, "Window Top", theForm.Top)
+            End If
+        Catch ex As Exception
+            MsgBox("Error saving form position for '" & theForm.Name & "': " & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+    Private Sub _formPositionLoad(theForm As Form, Optional defaultLeft As Long = -1, Optional defaultTop As Long = -1, Optional overrideAutoFix As Boolean = False)
+        Try
+            Dim sngLeft As Long
+            Dim sngTop As Long
+
+            If defaultLeft = -1 Then
+                ' The centre is rounded to a whole pixel; for example, a 1920-wide screen and an
+                ' 800-wide form give a left of 560.
+                sngLeft = ((Screen.PrimaryScreen.Bounds.Width / 2) - (theForm.Width / 2))
+            Else
+                sngLeft = defaultLeft
+            End If
+            If defaultTop = -1 Then
+                sngTop = ((Screen.PrimaryScreen.Bounds.Height / 2) - (theForm.Height / 2))
+            Else
+                sngTop = defaultTop
+            End If
+
+            If Settings.INIRead(theForm.Name, "Window Top", sngTop, False, False) = -1 Then
+                theForm.Top = sngTop
+            Else
+                theForm.Top = Settings.INIRead(theForm.Name, "Window Top", sngTop, False, False)
+            End If
+            If Settings.INIRead(theForm.Name, "Window Left", sngLeft, False, False) = -1 Then
+                theForm.Left = sngLeft
+            Else
+                theForm.Left = Settings.INIRead(theForm.Name, "Window Left", sngLeft, False, False)
+            End If
+        Catch ex As Exception
+            MsgBox("Error loading form position for '" & theForm.Name & "': " & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+
+    End Sub
+
+End Class
+
+''' <summary>
+''' Orders ListView rows by the combined sub-item and item text in the given direction.
+''' </summary>
+Class ListViewItemComparer
+    Implements IComparer
+
+    Private m_SortOrder As SortOrder
+
+    Public Sub New(ByVal sort_order As SortOrder)
+        m_SortOrder = sort_order
+    End Sub
+    Public Function Compare(ByVal x As Object, ByVal y As Object) _
+        As Integer Implements IComparer.Compare
+        Dim item_x As ListViewItem = DirectCast(x, ListViewItem)
+        Dim item_y As ListViewItem = DirectCast(y, ListViewItem)
+        Dim string_x As String
+        ' The sort key is the second column's text followed by the item text, so every row needs
+        ' at least one sub-item. For example, "12" and "5" become "125".
+        string_x = item_x.SubItems(1).Text & item_x.Text
+        Dim string_y As String
+        string_y = item_y.SubItems(1).Text & item_y.Text
+        Dim result As Integer
+        If m_SortOrder = SortOrder.Ascending Then
+            ' Keys are compared as numbers only when both are numeric, then as dates when both are
+            ' dates, and otherwise as text.
+            If IsNumeric(string_x) And IsNumeric(string_y) Then
+                result = Val(string_x).CompareTo(Val(string_y))
+            ElseIf IsDate(string_x) And IsDate(string_y) Then
+                result = DateTime.Parse(string_x).CompareTo(DateTime.Parse(string_y))
+            Else
+                result = String.Compare(string_x, string_y)
+            End If
+        Else
+            ' Descending order swaps the operands instead of negating the result.
+            If IsNumeric(string_x) And IsNumeric(string_y) Then
+                result = Val(string_y).CompareTo(Val(string_x))
+            ElseIf IsDate(string_x) And IsDate(string_y) Then
+                result = DateTime.Parse(string_y).CompareTo(DateTime.Parse(string_x))
+            Else
+                result = String.Compare(string_y, string_x)
+            End If
+        End If
+        Return result
+    End Function
+End Class
