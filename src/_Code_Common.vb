@@ -171,3 +171,34 @@ Class ListViewItemComparer
         Return result
     End Function
 End Class
+
+''' <summary>
+''' Shared helpers: the program's folder and version, folder paths and readable sizes.
+''' </summary>
+Public NotInheritable Class Common
+    ''' <summary>
+    ''' The folder of the running program, ending in "\".
+    ''' </summary>
+    Public Shared ReadOnly ProgPath As String = ProperPath(IO.Path.GetDirectoryName(GetType(Common).Assembly.Location))
+    Public Shared ReadOnly ProgVersion As String = GetType(Common).Assembly.GetName.Version.ToString
+
+    ''' <summary>
+    ''' The path ending in exactly one "\": "E:" gives "E:\".
+    ''' </summary>
+    Public Shared Function ProperPath(ByVal strPath As String) As String
+        Return strPath.TrimEnd("\"c) & "\"
+    End Function
+    ''' <summary>
+    ''' A size in the largest unit it reaches, to one decimal place: 1610612736 gives "1.5 GB".
+    ''' </summary>
+    Public Shared Function ConvertBytes(ByVal lngBytes As Long) As String
+        Dim strUnits() As String = {"bytes", "KB", "MB", "GB", "TB"}
+        Dim dblSize As Double = lngBytes
+        Dim intUnit As Integer = 0
+        While dblSize >= 1024 And intUnit < strUnits.Length - 1
+            dblSize /= 1024
+            intUnit += 1
+        End While
+        Return Math.Round(dblSize, 1) & " " & strUnits(intUnit)
+    End Function
+End Class
