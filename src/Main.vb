@@ -137,7 +137,7 @@ Public Class Main
             If File.Exists(BackgroundImagePath) Then
                 If CBool(Settings.INIRead("AppList", "Background", False, False, False)) Then
                     lstApps.BackgroundImageTiled = True
-                    lstApps.BackgroundImage = Image.FromFile(BackgroundImagePath)
+                    lstApps.BackgroundImage = Image.FromStream(File.OpenRead(BackgroundImagePath))
                 Else
                     lstApps.BackgroundImage = Nothing
                 End If
