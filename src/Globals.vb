@@ -21,7 +21,8 @@ Module Globals
     Public Function ResizeImage(ByVal image As Image, ByVal width As Integer, ByVal height As Integer) As Bitmap
         Dim rect As New Rectangle(0, 0, width, height)
         Dim newImage As New Bitmap(width, height)
-        newImage.SetResolution(image.HorizontalResolution, image.VerticalResolution)
+        ' Mono's bitmaps carry no resolution (0), which SetResolution refuses.
+        If image.HorizontalResolution > 0 Then newImage.SetResolution(image.HorizontalResolution, image.VerticalResolution)
 
         Using g As Graphics = Graphics.FromImage(newImage)
             ' SourceCopy writes pixels, alpha included, instead of blending them onto the empty
