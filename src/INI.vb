@@ -11,15 +11,16 @@ Public Class INI
         _strFilePath = strFilePath
     End Sub
     ''' <summary>
-    ''' Returns the line index of the key, or -1; intSection is the index of the section header, or
-    ''' -1 when the file has no such section.
+    ''' Returns the line index of the key, or -1; intSectionEnd is the index after the section's last
+    ''' line, or -1 when the file has no such section.
     ''' </summary>
-    Private Function FindKey(lstLines As List(Of String), strSection As String, strKey As String, ByRef intSection As Integer) As Integer
-        intSection = lstLines.FindIndex(Function(l) l.Trim.Equals("[" & strSection & "]", StringComparison.OrdinalIgnoreCase))
+    Private Function FindKey(lstLines As List(Of String), strSection As String, strKey As String, ByRef intSectionEnd As Integer) As Integer
+        Dim intSection As Integer = lstLines.FindIndex(Function(l) l.Trim.Equals("[" & strSection & "]", StringComparison.OrdinalIgnoreCase))
+        intSectionEnd = -1
         If intSection = -1 Then Return -1
-        For i As Integer = intSection + 1 To lstLines.Count - 1
-            If lstLines(i).Trim.StartsWith("[") Then Exit For
-            If lstLines(i).Split("="c)(0).Trim.Equals(strKey, StringComparison.OrdinalIgnoreCase) Then Return i
+        For intSectionEnd = intSection + 1 To lstLines.Count - 1
+            If lstLines(intSectionEnd).Trim.StartsWith("[") Then Exit For
+            If lstLines(intSectionEnd).Split("="c)(0).Trim.Equals(strKey, StringComparison.OrdinalIgnoreCase) Then Return intSectionEnd
         Next
         Return -1
     End Function
@@ -32,13 +33,13 @@ Public Class INI
     ''' </summary>
     Public Sub INIWrite(ByVal strSection As String, ByVal strKey As String, ByVal objValue As Object)
         Dim lstLines As List(Of String) = ReadLines()
-        Dim intSection As Integer
-        Dim intKey As Integer = FindKey(lstLines, strSection, strKey, intSection)
+        Dim intSectionEnd As Integer
+        Dim intKey As Integer = FindKey(lstLines, strSection, strKey, intSectionEnd)
         Dim strLine As String = strKey & "=" & CStr(objValue)
         If intKey <> -1 Then
             lstLines(intKey) = strLine
-        ElseIf intSection <> -1 Then
-            lstLines.Insert(intSection + 1, strLine)
+        ElseIf intSectionEnd <> -1 Then
+            lstLines.Insert(intSectionEnd, strLine)
         Else
             lstLines.Add("[" & strSection & "]")
             lstLines.Add(strLine)
