@@ -110,7 +110,8 @@ Public Class Main
             Dim strFolder As String = FixFolderPath(strFolderPath)
             If strFolder <> "" Then
                 If Directory.Exists(strFolder) Then
-                    Process.Start("explorer", AddQuotes(strFolder))
+                    ' No "\" before the closing quote: Mono reads "\"" as a quote inside the argument.
+                    Process.Start("explorer", AddQuotes(strFolder.TrimEnd("\"c)))
                     Call SetStatus("Browsed to folder: " & strFolder)
                 End If
             End If
