@@ -14,7 +14,7 @@ Public Class JobTests
 
     <Fact>
     Sub Start_RestoresSettingsAndSavedListByType()
-        StartClean(SavedEntries("b.sh", "a.sh").Concat({"[AppList]", "OnRun=1", "ViewType=1", "Font=DejaVu Serif", "FontSize=12", "FontBold=True", "FontItalic=False", "Column1Width=150", "Column2Width=90", "[Main]", "Window Width=600", "Window Height=400", "Window Left=10", "Window Top=20"}).ToArray)
+        StartClean(SavedEntries("b.sh", "a.sh").Concat({"[AppList]", "OnRun=1", "Background=True", "ViewType=1", "Font=DejaVu Serif", "FontSize=12", "FontBold=True", "FontItalic=False", "Column1Width=150", "Column2Width=90", "[Main]", "Window Width=600", "Window Height=400", "Window Left=10", "Window Top=20"}).ToArray)
         RunProgram(Sub()
                        With MainWindow()
                            Assert.Equal("2 apps loaded.", .stsBarStatus.Text)
@@ -22,6 +22,7 @@ Public Class JobTests
                            Assert.Equal("Tools", .lstApps.Items(1).Group.Header)
                            Assert.Equal("%file%", .lstApps.Items(1).SubItems(1).Text)
                            Assert.Equal(1, .mnuMainOnRun.SelectedIndex)
+                           Assert.True(.mnuMainBG.Checked)
                            Assert.Equal(View.Details, .lstApps.View)
                            Assert.Equal(12, .lstApps.Font.Size)
                            Assert.True(.lstApps.Font.Bold)
