@@ -46,11 +46,11 @@ Public Class AppData
             strAppData.AddRange({appitem.Text, If(appitem.Group Is Nothing, "", appitem.Group.Name), appitem.Tag, appitem.SubItems(1).Text})
         Next
         Settings.INIWrite(INISection, "Count", lstList.Items.Count)
-        For i As Integer = 0 To strAppData.Count - 1 Step 4
-            Settings.INIWrite(INISection, "Name" & (i \ 4 + 1), strAppData(i))
-            Settings.INIWrite(INISection, "Type" & (i \ 4 + 1), strAppData(i + 1))
-            Settings.INIWrite(INISection, "Path" & (i \ 4 + 1), strAppData(i + 2))
-            Settings.INIWrite(INISection, "CommandLine" & (i \ 4 + 1), strAppData(i + 3))
+        For i As Integer = 1 To lstList.Items.Count
+            Settings.INIWrite(INISection, "Name" & i, strAppData(4 * i - 4))
+            Settings.INIWrite(INISection, "Type" & i, strAppData(4 * i - 3))
+            Settings.INIWrite(INISection, "Path" & i, strAppData(4 * i - 2))
+            Settings.INIWrite(INISection, "CommandLine" & i, strAppData(4 * i - 1))
         Next
     End Sub
 End Class
