@@ -9,6 +9,10 @@ Public Class Main
     ''' applied do not write to the INI file.
     ''' </summary>
     Dim bolFormIsLoaded As Boolean = False
+    ''' <summary>
+    ''' Set when icons are asked for while the worker is busy, so they are rebuilt once it ends.
+    ''' </summary>
+    Dim bolRebuildIcons As Boolean = False
 #Region "Functions"
     Private Sub SaveColumnWidths()
         Try
@@ -229,10 +233,15 @@ Public Class Main
 #End Region
     ''' <summary>
     ''' Without a forced rebuild, the saved cache file is tried first, and a failed or empty load
-    ''' falls back to a rebuild. RunWorkerAsync throws InvalidOperationException if the worker is
-    ''' still busy, so this must not be called again until RunWorkerCompleted has run.
+    ''' falls back to a rebuild. A call while the worker is still busy cancels it, and
+    ''' RunWorkerCompleted then starts a rebuild.
     ''' </summary>
     Public Sub GetIcons(Optional bolRebuildNow As Boolean = False)
+        If bgwLoadIcons.IsBusy Then
+            bolRebuildIcons = True
+            bgwLoadIcons.CancelAsync()
+            Exit Sub
+        End If
         'Load icons
         If bolRebuildNow Then
             'Force icon rebuild
@@ -453,7 +462,8 @@ Public Class Main
     End Sub
     ''' <summary>
     ''' This pairs with the SuspendLayout calls in GetIcons. It writes the rebuilt icons to the
-    ''' cache file so the next start can load them instead of extracting them again.
+    ''' cache file so the next start can load them instead of extracting them again, unless a
+    ''' rebuild was asked for while the worker ran; that rebuild starts instead.
     ''' </summary>
     Private Sub bgwLoadIcons_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bgwLoadIcons.RunWorkerCompleted
         stsBarIcons.Text = ""
@@ -461,7 +471,12 @@ Public Class Main
         lstApps.ResumeLayout()
         lstApps.Refresh()
         UpdateStatusBarProgress(0)
-        Call SaveIcons()
+        If bolRebuildIcons Then
+            bolRebuildIcons = False
+            Call GetIcons(True)
+        Else
+            Call SaveIcons()
+        End If
     End Sub
 #End Region
     Private Sub mnuContextAdd_Click(sender As Object, e As EventArgs) Handles mnuContextAdd.Click

@@ -199,6 +199,7 @@ Public Class JobTests
                        Assert.Equal(BesideProgram("tool.sh"), MainWindow.lstApps.Items(0).ImageKey)
                        Assert.Equal(32, MainWindow.imlIconsLarge.Images(0).Width)
                        MainWindow.mnuMainRebuildIcons.PerformClick()
+                       MainWindow.mnuMainRebuildIcons.PerformClick()
                    End Sub,
                    Sub() Assert.Equal("unknown.ico", MainWindow.lstApps.Items(0).ImageKey))
     End Sub
