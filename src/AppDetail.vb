@@ -38,6 +38,9 @@ Public Class AppDetail
     End Sub
 
     Public Sub BrowseForFile()
+        ' Path calls throw on illegal path characters. With this line, a bad path just opens the
+        ' dialog without it.
+        On Error Resume Next
         Dim strFixedFilePath As String = FixFilePath(txtLocation.Text)
         With dlgBrowse
             If strFixedFilePath <> "" Then

@@ -372,8 +372,13 @@ Public Class Main
     End Sub
     Private Sub lstApps_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstApps.SelectedIndexChanged
         If lstApps.SelectedItems.Count = 1 Then
-            mnuContextBrowseDrive.Text = "Browse " & Path.GetPathRoot(FixFilePath(lstApps.SelectedItems(0).Tag))
-            mnuMainToolsBrowseDrive.Text = mnuContextBrowseDrive.Text
+            Try
+                mnuContextBrowseDrive.Text = "Browse " & Path.GetPathRoot(FixFilePath(lstApps.SelectedItems(0).Tag))
+                mnuMainToolsBrowseDrive.Text = mnuContextBrowseDrive.Text
+            Catch ex As ArgumentException
+                ' A path with characters that are illegal in paths has no root, so the menus keep
+                ' their text.
+            End Try
             ' The label width divided by 6 is passed as the length. At the designer width of 514
             ' this gives 86.
             SetStatus(FormatStatusBarPath(lstApps.SelectedItems(0).Tag, CInt(stsBarStatus.Width / 6)))
@@ -546,7 +551,11 @@ Public Class Main
     End Sub
     Private Sub mnuContextBrowseDrive_Click(sender As Object, e As EventArgs) Handles mnuContextBrowseDrive.Click, mnuMainToolsBrowseDrive.Click
         If lstApps.SelectedItems.Count = 1 Then
-            Call BrowseToFolder(Path.GetPathRoot(FixFilePath(lstApps.SelectedItems(0).Tag)))
+            Try
+                Call BrowseToFolder(Path.GetPathRoot(FixFilePath(lstApps.SelectedItems(0).Tag)))
+            Catch ex As ArgumentException
+                Call SetStatus("Error browsing to folder: " & ex.Message)
+            End Try
         End If
     End Sub
     Private Sub mnuContextCommandHere_Click(sender As Object, e As EventArgs) Handles mnuContextCommandHere.Click, mnuMainToolsPromptHere.Click
