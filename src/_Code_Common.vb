@@ -152,7 +152,7 @@ Class ListViewItemComparer
             ' Keys are compared as numbers only when both are numeric, then as dates when both are
             ' dates, and otherwise as text.
             If IsNumeric(string_x) And IsNumeric(string_y) Then
-                result = Val(string_x).CompareTo(Val(string_y))
+                result = CDbl(string_x).CompareTo(CDbl(string_y))
             ElseIf IsDate(string_x) And IsDate(string_y) Then
                 result = DateTime.Parse(string_x).CompareTo(DateTime.Parse(string_y))
             Else
@@ -161,7 +161,7 @@ Class ListViewItemComparer
         Else
             ' Descending order swaps the operands instead of negating the result.
             If IsNumeric(string_x) And IsNumeric(string_y) Then
-                result = Val(string_y).CompareTo(Val(string_x))
+                result = CDbl(string_y).CompareTo(CDbl(string_x))
             ElseIf IsDate(string_x) And IsDate(string_y) Then
                 result = DateTime.Parse(string_y).CompareTo(DateTime.Parse(string_x))
             Else
