@@ -137,12 +137,14 @@ Public Class Main
     End Sub
     Private Sub LoadBackground()
         Try
+            ' The image shown before is disposed once it has been replaced or cleared.
+            Dim imgOld As Image = lstApps.BackgroundImage
             ' A missing image file clears the background and is reported, whatever the Background
             ' setting says.
             If File.Exists(BackgroundImagePath) Then
                 If CBool(Settings.INIRead("AppList", "Background", False, False, False)) Then
                     lstApps.BackgroundImageTiled = True
-                    lstApps.BackgroundImage = Image.FromStream(File.OpenRead(BackgroundImagePath))
+                    lstApps.BackgroundImage = Image.FromStream(New MemoryStream(File.ReadAllBytes(BackgroundImagePath)))
                 Else
                     lstApps.BackgroundImage = Nothing
                 End If
@@ -150,6 +152,7 @@ Public Class Main
                 lstApps.BackgroundImage = Nothing
                 Call SetStatus("Background image '" & BackgroundImagePath & "' not found.")
             End If
+            If imgOld IsNot Nothing Then imgOld.Dispose()
         Catch ex As Exception
             Call SetStatus("Error loading background image: " & ex.Message)
         End Try
