@@ -11,8 +11,8 @@ Module Globals
     Public SettingsFilePath As String = ProgPath & SettingsFileName
     Public Settings As New INI(SettingsFilePath)
     Public IconFileName As String = "AutoRunMenuIconCache.dat"
-    Public BackgroundImage As String = "AutoRunMenuBackground.jpg"
-    Public BackgroundImagePath As String = ProgPath & BackgroundImage
+    Public BackgroundImageFileName As String = "AutoRunMenuBackground.jpg"
+    Public BackgroundImagePath As String = ProgPath & BackgroundImageFileName
 
     ''' <summary>
     ''' Width and height are used as given, so aspect ratio is not kept; the caller owns the
@@ -65,9 +65,9 @@ Module Globals
     ''' An index of -1 opens the dialog for a new entry with blank fields; otherwise it edits that
     ''' row.
     ''' </summary>
-    Public Sub ShowAppDetail(Optional ByVal lstIndex As Integer = -1, Optional ByVal strName As String = "", Optional ByVal strType As String = "", Optional ByVal strLocation As String = "", Optional ByVal strCommandLine As String = "")
+    Public Sub ShowAppDetail(Optional ByVal intListIndex As Integer = -1, Optional ByVal strName As String = "", Optional ByVal strType As String = "", Optional ByVal strLocation As String = "", Optional ByVal strCommandLine As String = "")
         AppDetail.lstAppDataTypes = Main.MenuAppData.strAppDataTypes
-        If lstIndex = -1 Then
+        If intListIndex = -1 Then
             AppDetail.intListIndex = -1
             AppDetail.txtName.Text = ""
             AppDetail.cboType.Text = ""
@@ -75,7 +75,7 @@ Module Globals
             AppDetail.txtCommandLine.Text = ""
             AppDetail.ShowDialog()
         Else
-            AppDetail.intListIndex = lstIndex
+            AppDetail.intListIndex = intListIndex
             AppDetail.txtName.Text = strName
             AppDetail.cboType.Text = strType
             AppDetail.txtLocation.Text = strLocation

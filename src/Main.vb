@@ -5,7 +5,7 @@ Public Class Main
     Public MenuAppData As New AppData
     Dim FormWindowSettings As New PersistForm(Me)
     ''' <summary>
-    ''' This stays False until Form1_Load finishes, so handlers fired while settings are being
+    ''' This stays False until Main_Load finishes, so handlers fired while settings are being
     ''' applied do not write to the INI file.
     ''' </summary>
     Dim bolFormIsLoaded As Boolean = False
@@ -353,7 +353,7 @@ Public Class Main
     Private Sub SetStatus(strText As String)
         stsBarStatus.Text = strText
     End Sub
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Main_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' A result of -1 leaves the free space out of the title.
         Dim bytFreeSpace As Long = GetTotalFreeSpace(ProgDrive)
         If bytFreeSpace = -1 Then

@@ -3,26 +3,26 @@
 ''' </summary>
 Public Class PersistForm
 
-    Private _strForm As Form
+    Private _frmForm As Form
     Private _bolIsLoaded As Boolean = False  ' Serves for tracking whether a form has been loaded (Do not save or load settings until it has)
 
     Public Sub New(theForm As Form)
-        _strForm = theForm
+        _frmForm = theForm
     End Sub
     Public Property Form As Form
         Get
-            Return _strForm
+            Return _frmForm
         End Get
         Set(value As Form)
-            _strForm = value
+            _frmForm = value
         End Set
     End Property
     Public Sub LoadSettings()
         On Error Resume Next
         ' Size is restored before position because the default centred position is worked out from
         ' the form's current width and height.
-        _formSizeLoad(_strForm)
-        _formPositionLoad(_strForm)
+        _formSizeLoad(_frmForm)
+        _formPositionLoad(_frmForm)
         _bolIsLoaded = True
     End Sub
     Public Sub SaveSettings()
@@ -30,8 +30,8 @@ Public Class PersistForm
         ' Nothing is saved until LoadSettings has run, so a form closed before loading cannot
         ' overwrite the stored bounds with its designer size.
         If _bolIsLoaded Then
-            _formPositionSave(_strForm)
-            _formSizeSave(_strForm)
+            _formPositionSave(_frmForm)
+            _formSizeSave(_frmForm)
         End If
     End Sub
     Private Sub _formSizeSave(theForm As Form)
@@ -92,31 +92,31 @@ Public Class PersistForm
     End Sub
     Private Sub _formPositionLoad(theForm As Form, Optional defaultLeft As Long = -1, Optional defaultTop As Long = -1, Optional overrideAutoFix As Boolean = False)
         Try
-            Dim sngLeft As Long
-            Dim sngTop As Long
+            Dim lngLeft As Long
+            Dim lngTop As Long
 
             If defaultLeft = -1 Then
                 ' The centre is rounded to a whole pixel; for example, a 1920-wide screen and an
                 ' 800-wide form give a left of 560.
-                sngLeft = ((Screen.PrimaryScreen.Bounds.Width / 2) - (theForm.Width / 2))
+                lngLeft = ((Screen.PrimaryScreen.Bounds.Width / 2) - (theForm.Width / 2))
             Else
-                sngLeft = defaultLeft
+                lngLeft = defaultLeft
             End If
             If defaultTop = -1 Then
-                sngTop = ((Screen.PrimaryScreen.Bounds.Height / 2) - (theForm.Height / 2))
+                lngTop = ((Screen.PrimaryScreen.Bounds.Height / 2) - (theForm.Height / 2))
             Else
-                sngTop = defaultTop
+                lngTop = defaultTop
             End If
 
-            If Settings.INIRead(theForm.Name, "Window Top", sngTop, False, False) = -1 Then
-                theForm.Top = sngTop
+            If Settings.INIRead(theForm.Name, "Window Top", lngTop, False, False) = -1 Then
+                theForm.Top = lngTop
             Else
-                theForm.Top = Settings.INIRead(theForm.Name, "Window Top", sngTop, False, False)
+                theForm.Top = Settings.INIRead(theForm.Name, "Window Top", lngTop, False, False)
             End If
-            If Settings.INIRead(theForm.Name, "Window Left", sngLeft, False, False) = -1 Then
-                theForm.Left = sngLeft
+            If Settings.INIRead(theForm.Name, "Window Left", lngLeft, False, False) = -1 Then
+                theForm.Left = lngLeft
             Else
-                theForm.Left = Settings.INIRead(theForm.Name, "Window Left", sngLeft, False, False)
+                theForm.Left = Settings.INIRead(theForm.Name, "Window Left", lngLeft, False, False)
             End If
         Catch ex As Exception
             MsgBox("Error loading form position for '" & theForm.Name & "': " & ex.Message, MsgBoxStyle.Exclamation)

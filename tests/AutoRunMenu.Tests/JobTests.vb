@@ -163,7 +163,7 @@ Public Class JobTests
     Sub ViewSettings_ChangeTheListAndAreSaved()
         StartClean()
         Using bmp As New Bitmap(8, 8)
-            bmp.Save(BesideProgram(BackgroundImage), Imaging.ImageFormat.Jpeg)
+            bmp.Save(BesideProgram(BackgroundImageFileName), Imaging.ImageFormat.Jpeg)
         End Using
         RunProgram(Sub()
                        MainWindow.mnuMainBG.PerformClick()

@@ -22,7 +22,7 @@ Friend Module TestProgram
     ''' Removes what the program keeps beside itself, and the stand-ins' log, so nothing is saved.
     ''' </summary>
     Public Sub StartClean(ParamArray strSettings() As String)
-        For Each strFile In {SettingsFileName, IconFileName, BackgroundImage}
+        For Each strFile In {SettingsFileName, IconFileName, BackgroundImageFileName}
             File.Delete(BesideProgram(strFile))
         Next
         File.Delete(StubLog)
