@@ -28,7 +28,7 @@ Public Class AppData
         For i As Integer = 1 To intCount
             Dim appitem As New ListViewItem(CStr(Settings.INIRead(INISection, "Name" & i, "", False, False)))
             Dim strType As String = Settings.INIRead(INISection, "Type" & i, "", False, False)
-            appitem.Tag = CStr(Settings.INIRead(INISection, "Path" & i, "", False, False))
+            appitem.Tag = Settings.INIRead(INISection, "Path" & i, "", False, False)
             appitem.SubItems.Add(CStr(Settings.INIRead(INISection, "CommandLine" & i, "", False, False)))
             Call AddType(strType, True, lstList, Nothing)
             appitem.Group = lstList.Groups(strType)

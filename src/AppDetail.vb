@@ -65,8 +65,7 @@ Public Class AppDetail
                                              "Do you wish to update the path drive from " &
                                              IO.Path.GetPathRoot(txtLocation.Text) & " to " &
                                              IO.Path.GetPathRoot(strFixedFilePath) & "?"
-                Dim box1 As MsgBoxResult = MsgBox(strMsgBoxStr, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Drive change")
-                If box1 = MsgBoxResult.Yes Then
+                If MsgBox(strMsgBoxStr, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Drive change") = MsgBoxResult.Yes Then
                     txtLocation.Text = strFixedFilePath
                 End If
             End If
@@ -108,8 +107,7 @@ Public Class AppDetail
         On Error Resume Next
         ' This only fills an empty name, so a name the user typed is never overwritten.
         If txtLocation.Text <> "" And txtName.Text = "" Then
-            Dim strFN As String = IO.Path.GetFileNameWithoutExtension(txtLocation.Text)
-            txtName.Text = strFN
+            txtName.Text = IO.Path.GetFileNameWithoutExtension(txtLocation.Text)
         End If
     End Sub
     Private Sub AutomaticTypeAssociation()

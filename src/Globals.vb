@@ -156,17 +156,14 @@ Module Globals
     ''' Unlike FixFilePath, this returns "" when neither path exists.
     ''' </summary>
     Public Function GetAppWorkingPath(ByVal strPath As String) As String
-        Dim strNewPath As String
-        strNewPath = strPath
         If Not System.IO.File.Exists(strPath) Then
             If Not System.IO.File.Exists(ReplacePathWithProgDrive(strPath)) Then
                 Return ""
             Else
-                strNewPath = ReplacePathWithProgDrive(strPath)
-                Return strNewPath
+                Return ReplacePathWithProgDrive(strPath)
             End If
         Else
-            Return strNewPath
+            Return strPath
         End If
     End Function
 

@@ -173,14 +173,14 @@ Public Class Main
             ' SelectedIndex fires SelectedIndexChanged, but bolFormIsLoaded is still False, so
             ' nothing is written back.
             mnuMainOnRun.SelectedIndex = Settings.INIRead(INISection, "OnRun", 0, False, False)
-            mnuMainBG.Checked = Settings.INIRead("AppList", "Background", False, False, False)
+            mnuMainBG.Checked = Settings.INIRead(INISection, "Background", False, False, False)
             Call LoadBackground()
             mnuMainViewType.Items.Add("View: Large icons")
             mnuMainViewType.Items.Add("View: Details")
             mnuMainViewType.Items.Add("View: Small icons")
             mnuMainViewType.Items.Add("View: List")
             mnuMainViewType.Items.Add("View: Tiles")
-            mnuMainViewType.SelectedIndex = Settings.INIRead("AppList", "ViewType", 4, False, False)
+            mnuMainViewType.SelectedIndex = Settings.INIRead(INISection, "ViewType", 4, False, False)
             ' The five entries follow the order of the View enum (LargeIcon 0, Details 1,
             ' SmallIcon 2, List 3, Tile 4), so the index is assigned straight to View. The default
             ' of 4 is Tile.
